@@ -1,0 +1,2 @@
+Public Class ClsSql
+End Class
