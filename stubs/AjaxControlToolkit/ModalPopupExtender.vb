@@ -1,0 +1,38 @@
+' Stand-in for AjaxControlToolkit's ModalPopupExtender, which NuGet does not serve. It works on the
+' server only: Show() and Hide() set whether the control named by PopupControlID is rendered, that
+' state is kept in view state across postbacks, and a postback from CancelControlID hides it.
+Public Class ModalPopupExtender
+    Inherits Control
+
+    Public Property TargetControlID As String
+    Public Property PopupControlID As String
+    Public Property CancelControlID As String
+
+    Private Property Shown As Boolean
+        Get
+            Return ViewState("Shown") IsNot Nothing AndAlso CBool(ViewState("Shown"))
+        End Get
+        Set(value As Boolean)
+            ViewState("Shown") = value
+        End Set
+    End Property
+
+    Public Sub Show()
+        Shown = True
+    End Sub
+
+    Public Sub Hide()
+        Shown = False
+    End Sub
+
+    Protected Overrides Sub OnLoad(e As EventArgs)
+        MyBase.OnLoad(e)
+        Dim Cancel As Control = NamingContainer.FindControl(CancelControlID)
+        If Page.IsPostBack AndAlso Cancel IsNot Nothing AndAlso Page.Request.Form(Cancel.UniqueID) IsNot Nothing Then Hide()
+    End Sub
+
+    Protected Overrides Sub OnPreRender(e As EventArgs)
+        MyBase.OnPreRender(e)
+        NamingContainer.FindControl(PopupControlID).Visible = Shown
+    End Sub
+End Class
