@@ -70,7 +70,7 @@ Public Class PageClient
     End Function
 
     Public Function PopupShown() As Boolean
-        Return Html.Contains("id=""Pnl1""")
+        Return Html.Contains("id=""Pnl1""") AndAlso Not Html.Contains("id=""Pnl1"" style=""display:none")
     End Function
 
     Private Shared Function Attr(Tag As String, Name As String) As String

@@ -14,10 +14,9 @@ Public Class ProductsPageTests
         Dim Page As New PageClient()
         Assert.Equal("-1", Page.Options("DdlDeptSearch").First())
         Assert.Equal({"-1", "1", "2", "3"}, Page.Options("DdlDeptSearch").OrderBy(Function(V) V))
+        Assert.Equal({"1", "2", "3"}, Page.Options("DdlDeptAdd").OrderBy(Function(V) V))
         Assert.Contains(Code, Page.Codes())
         Assert.False(Page.PopupShown())
-        Page.Post("__EVENTTARGET", "LnkAdd")
-        Assert.Equal({"1", "2", "3"}, Page.Options("DdlDeptAdd").OrderBy(Function(V) V))
     End Sub
 
     <Fact>

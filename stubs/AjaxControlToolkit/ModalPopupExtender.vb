@@ -1,6 +1,6 @@
 ' Stand-in for AjaxControlToolkit's ModalPopupExtender, which NuGet does not serve. It works on the
-' server only: Show() and Hide() set whether the control named by PopupControlID is rendered, that
-' state is kept in view state across postbacks, and a postback from CancelControlID hides it.
+' server only: Show() and Hide() show and hide the control named by PopupControlID (display:none),
+' that state is kept in view state across postbacks, and a postback from CancelControlID hides it.
 Public Class ModalPopupExtender
     Inherits Control
 
@@ -33,6 +33,7 @@ Public Class ModalPopupExtender
 
     Protected Overrides Sub OnPreRender(e As EventArgs)
         MyBase.OnPreRender(e)
-        NamingContainer.FindControl(PopupControlID).Visible = Shown
+        Dim Popup As WebControls.WebControl = CType(NamingContainer.FindControl(PopupControlID), WebControls.WebControl)
+        If Shown Then Popup.Style.Remove("display") Else Popup.Style("display") = "none"
     End Sub
 End Class
