@@ -19,7 +19,7 @@ Public Class PageClient
             Form(Attr(Input.Groups(1).Value, "name")) = If(Attr(Input.Groups(1).Value, "value"), "")
         Next
         For Each Name As String In {"DdlDeptSearch", "DdlDeptAdd"}
-            If Html.Contains("<select name=""" & Name & """") Then Form(Name) = Selected(Name)
+            Form(Name) = Selected(Name)
         Next
         For I As Integer = 0 To NamesAndValues.Length - 1 Step 2
             Form(NamesAndValues(I)) = NamesAndValues(I + 1)
@@ -41,13 +41,11 @@ Public Class PageClient
     End Sub
 
     Public Function Options(SelectName As String) As List(Of String)
-        Dim List As String = Regex.Match(Html, "<select name=""" & SelectName & """.*?</select>", RegexOptions.Singleline).Value
-        Return Regex.Matches(List, "value=""([^""]*)""").Select(Function(M) M.Groups(1).Value).ToList()
+        Return Regex.Matches(SelectTag(SelectName), "value=""([^""]*)""").Select(Function(M) M.Groups(1).Value).ToList()
     End Function
 
     Public Function Selected(SelectName As String) As String
-        Dim List As String = Regex.Match(Html, "<select name=""" & SelectName & """.*?</select>", RegexOptions.Singleline).Value
-        Dim Chosen As Match = Regex.Match(List, "selected=""selected"" value=""([^""]*)""")
+        Dim Chosen As Match = Regex.Match(SelectTag(SelectName), "selected=""selected"" value=""([^""]*)""")
         Return If(Chosen.Success, Chosen.Groups(1).Value, Options(SelectName).First())
     End Function
 
@@ -70,7 +68,11 @@ Public Class PageClient
     End Function
 
     Public Function PopupShown() As Boolean
-        Return Html.Contains("id=""Pnl1""") AndAlso Not Html.Contains("id=""Pnl1"" style=""display:none")
+        Return Not Html.Contains("id=""Pnl1"" style=""display:none")
+    End Function
+
+    Private Function SelectTag(SelectName As String) As String
+        Return Regex.Match(Html, "<select name=""" & SelectName & """.*?</select>", RegexOptions.Singleline).Value
     End Function
 
     Private Shared Function Attr(Tag As String, Name As String) As String

@@ -10,7 +10,7 @@ Public Class ModalPopupExtender
 
     Private Property Shown As Boolean
         Get
-            Return ViewState("Shown") IsNot Nothing AndAlso CBool(ViewState("Shown"))
+            Return CBool(If(ViewState("Shown"), False))
         End Get
         Set(value As Boolean)
             ViewState("Shown") = value
@@ -27,8 +27,7 @@ Public Class ModalPopupExtender
 
     Protected Overrides Sub OnLoad(e As EventArgs)
         MyBase.OnLoad(e)
-        Dim Cancel As Control = NamingContainer.FindControl(CancelControlID)
-        If Page.IsPostBack AndAlso Cancel IsNot Nothing AndAlso Page.Request.Form(Cancel.UniqueID) IsNot Nothing Then Hide()
+        If Page.Request.Form(NamingContainer.FindControl(CancelControlID).UniqueID) IsNot Nothing Then Hide()
     End Sub
 
     Protected Overrides Sub OnPreRender(e As EventArgs)
