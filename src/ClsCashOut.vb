@@ -29,8 +29,9 @@ Public Class ClsCashOut
         Return GetTable(Conn, Sql & StrSelect & " ORDER BY d.ProductDeptCode, p.ProductOrdering, p.ProductCode", DeptID, DeptID)
     End Function
 
-    Public Function Check_ProductCode(ByVal Conn As OdbcConnection, ByVal Code As String) As Boolean
-        Return CInt(NewCommand(Conn, "SELECT COUNT(*) FROM cashoutproduct WHERE ProductCode = ? AND Deleted = 0", Code).ExecuteScalar()) > 0
+    ''' <summary>Whether a product that is not deleted, other than ExceptID, has this code.</summary>
+    Public Function Check_ProductCode(ByVal Conn As OdbcConnection, ByVal Code As String, Optional ByVal ExceptID As Integer = -1) As Boolean
+        Return CInt(NewCommand(Conn, "SELECT COUNT(*) FROM cashoutproduct WHERE ProductCode = ? AND Deleted = 0 AND ProductID <> ?", Code, ExceptID).ExecuteScalar()) > 0
     End Function
 
     Public Function AutoGen(ByVal Conn As OdbcConnection, ByVal Which As Select_Dept_or_product) As Integer

@@ -175,8 +175,7 @@ Partial Class CashOut_Page_Cashout_Products
             Dim ProID As Integer
             Select Case Session("SelectEvent")
                 Case "Add"
-                    ' The code is checked for uniqueness only when adding; an update can set a
-                    ' code without this check.
+                    ' The code must not be in use by a product that is not deleted.
                     If ClsCash.Check_ProductCode(Defaultconn, TxtCode.Text) = True Then
                         ScriptManager.RegisterStartupScript(Page, GetType(String), "Test", "<script>alert('ใส่ หมวด Cash ซ้ำ  กรุณาใส่ หมวด Cash ใหม่')</script>", False)
                         Exit Sub
@@ -190,7 +189,16 @@ Partial Class CashOut_Page_Cashout_Products
                     ' ASP.NET session keys are case-insensitive, so this reads the value
                     ' ImgUpdate_Click stored under "ProID".
                     ProID = Session("ProId")
+                    ' The code must not be in use by another product that is not deleted.
+                    If ClsCash.Check_ProductCode(Defaultconn, TxtCode.Text, ProID) = True Then
+                        ScriptManager.RegisterStartupScript(Page, GetType(String), "Test", "<script>alert('ใส่ หมวด Cash ซ้ำ  กรุณาใส่ หมวด Cash ใหม่')</script>", False)
+                        Exit Sub
+                    End If
                     ClsCash.Update_Product(Defaultconn, ProID, DdlDeptAdd.SelectedValue, TxtCode.Text, TxtName.Text, TxtDesp.Text, TxtOrdering.Text, 0)
+                Case Else
+                    ' The mode is gone when the session has expired, so there is nothing to save.
+                    ScriptManager.RegisterStartupScript(Page, GetType(String), "Test", "<script>alert('ไม่พบรายการที่จะบันทึก กรุณาเลือกเพิ่มหรือแก้ไขใหม่อีกครั้ง')</script>", False)
+                    Exit Sub
             End Select
 
             ScriptManager.RegisterStartupScript(Page, GetType(String), "Test", "<script>alert('บันทึกข้อมูลเรียบร้อยแล้ว')</script>", False)

@@ -60,6 +60,9 @@ Public Class ProductsPageTests
             Assert.Equal(Entry.Item2, Page.Alert())
             Assert.True(Page.PopupShown())
         Next
+        Dim Expired As New PageClient()
+        Expired.Post("TxtCode", Refused, "TxtName", "ชื่อ", "TxtOrdering", "1", "BtnSave", "บันทึก")
+        Assert.Equal("ไม่พบรายการที่จะบันทึก กรุณาเลือกเพิ่มหรือแก้ไขใหม่อีกครั้ง", Expired.Alert())
         Dim Codes As List(Of String) = New PageClient().Codes()
         Assert.DoesNotContain(Refused, Codes)
         Assert.Single(Codes, Used)
