@@ -175,7 +175,6 @@ Partial Class CashOut_Page_Cashout_Products
             Dim ProID As Integer
             Select Case Session("SelectEvent")
                 Case "Add"
-                    ' The code must not be in use by a product that is not deleted.
                     If ClsCash.Check_ProductCode(Defaultconn, TxtCode.Text) = True Then
                         ScriptManager.RegisterStartupScript(Page, GetType(String), "Test", "<script>alert('ใส่ หมวด Cash ซ้ำ  กรุณาใส่ หมวด Cash ใหม่')</script>", False)
                         Exit Sub
@@ -189,7 +188,6 @@ Partial Class CashOut_Page_Cashout_Products
                     ' ASP.NET session keys are case-insensitive, so this reads the value
                     ' ImgUpdate_Click stored under "ProID".
                     ProID = Session("ProId")
-                    ' The code must not be in use by another product that is not deleted.
                     If ClsCash.Check_ProductCode(Defaultconn, TxtCode.Text, ProID) = True Then
                         ScriptManager.RegisterStartupScript(Page, GetType(String), "Test", "<script>alert('ใส่ หมวด Cash ซ้ำ  กรุณาใส่ หมวด Cash ใหม่')</script>", False)
                         Exit Sub
