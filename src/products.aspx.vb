@@ -117,19 +117,19 @@ Partial Class CashOut_Page_Cashout_Products
         ' TabIndex is read late-bound from the clicked ImageButton and restored from view state,
         ' so it picks the same row that was bound.
         Session("ProID") = GrCash.DataKeys(sender.tabindex).Value.ToString
-        Dim LblCode As Label = DirectCast(GrCash.Rows(sender.tabindex).FindControl("LblCode"), Label)
-        TxtCode.Text = LblCode.Text
-        LblCode = DirectCast(GrCash.Rows(sender.tabindex).FindControl("LblName"), Label)
-        TxtName.Text = LblCode.Text
-        LblCode = DirectCast(GrCash.Rows(sender.tabindex).FindControl("LblOrdering"), Label)
-        TxtOrdering.Text = LblCode.Text
+        Dim Lbl As Label = DirectCast(GrCash.Rows(sender.tabindex).FindControl("LblCode"), Label)
+        TxtCode.Text = Lbl.Text
+        Lbl = DirectCast(GrCash.Rows(sender.tabindex).FindControl("LblName"), Label)
+        TxtName.Text = Lbl.Text
+        Lbl = DirectCast(GrCash.Rows(sender.tabindex).FindControl("LblOrdering"), Label)
+        TxtOrdering.Text = Lbl.Text
 
-        LblCode = DirectCast(GrCash.Rows(sender.tabindex).FindControl("LblDesp"), Label)
-        TxtDesp.Text = LblCode.Text
-        LblCode = DirectCast(GrCash.Rows(sender.tabindex).FindControl("LblDeptCode"), Label)
+        Lbl = DirectCast(GrCash.Rows(sender.tabindex).FindControl("LblDesp"), Label)
+        TxtDesp.Text = Lbl.Text
+        Lbl = DirectCast(GrCash.Rows(sender.tabindex).FindControl("LblDeptCode"), Label)
         ' The department is matched by its displayed code text. If no item matches, the previous
         ' selection in DdlDeptAdd is kept.
-        Dim DeptItem As ListItem = DdlDeptAdd.Items.FindByText(LblCode.Text)
+        Dim DeptItem As ListItem = DdlDeptAdd.Items.FindByText(Lbl.Text)
         If DeptItem IsNot Nothing Then
             DdlDeptAdd.ClearSelection()
             DeptItem.Selected = True
