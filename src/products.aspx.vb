@@ -138,9 +138,9 @@ Partial Class CashOut_Page_Cashout_Products
         ModalPopupExtender1.Show()
     End Sub
     Protected Sub ImgDeleted_Click(sender As Object, e As ImageClickEventArgs)
-        Dim CashDeptID As Integer = GrCash.DataKeys(sender.tabindex).Value.ToString
+        Dim ProID As Integer = GrCash.DataKeys(sender.tabindex).Value
         Dim Lbl As Label = DirectCast(GrCash.Rows(sender.tabindex).FindControl("LblCode"), Label)
-        ClsCash.Delete_Product(Defaultconn, CashDeptID)
+        ClsCash.Delete_Product(Defaultconn, ProID)
         ' The code is JavaScript-encoded before it goes into the alert string, so quotes in it
         ' cannot break the script.
         ScriptManager.RegisterStartupScript(Page, GetType(String), "Test1", "<script>alert('ทำการลบ " & System.Web.HttpUtility.JavaScriptStringEncode(Lbl.Text) & " เรียบร้อยแล้ว');</script>", False)
