@@ -103,8 +103,8 @@ Partial Class CashOut_Page_Cashout_Products
             Dim ImgDeleted As ImageButton = DirectCast(e.Row.Cells(0).FindControl("ImgDeleted"), ImageButton)
             Dim ImgUpdate As ImageButton = DirectCast(e.Row.Cells(0).FindControl("ImgUpdate"), ImageButton)
             ImgDeleted.CommandArgument = Index.ToString
-            ImgDeleted.TabIndex = CShort(Index.ToString)
-            ImgUpdate.TabIndex = CShort(Index.ToString)
+            ImgDeleted.TabIndex = CShort(Index)
+            ImgUpdate.TabIndex = CShort(Index)
             ImgUpdate.CommandArgument = Index.ToString
 
             Index = Index + 1
