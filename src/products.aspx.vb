@@ -64,8 +64,8 @@ Partial Class CashOut_Page_Cashout_Products
         Dim WebConfig As System.Configuration.Configuration
         WebConfig = System.Web.Configuration.WebConfigurationManager.OpenWebConfiguration(Request.ApplicationPath)
 
-        DefaultIPAddress = CStr(WebConfig.AppSettings.Settings.Item("DBServer").Value)
-        defaultdbname = CStr(WebConfig.AppSettings.Settings.Item("DBName").Value)
+        DefaultIPAddress = WebConfig.AppSettings.Settings.Item("DBServer").Value
+        defaultdbname = WebConfig.AppSettings.Settings.Item("DBName").Value
 
     End Sub
 
