@@ -185,9 +185,7 @@ Partial Class CashOut_Page_Cashout_Products
                     End If
 
                 Case "Update"
-                    ' ASP.NET session keys are case-insensitive, so this reads the value
-                    ' ImgUpdate_Click stored under "ProID".
-                    ProID = Session("ProId")
+                    ProID = Session("ProID")
                     If ClsCash.Check_ProductCode(Defaultconn, TxtCode.Text, ProID) = True Then
                         ScriptManager.RegisterStartupScript(Page, GetType(String), "Test", "<script>alert('ใส่ หมวด Cash ซ้ำ  กรุณาใส่ หมวด Cash ใหม่')</script>", False)
                         Exit Sub
