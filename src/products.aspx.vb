@@ -76,8 +76,6 @@ Partial Class CashOut_Page_Cashout_Products
 
         If Not IsPostBack Then
             Search_Cash_Dept()
-            Dim Dt As New DataTable
-            Dt = ClsCash.Search_CashOutProductDept(Defaultconn, ClsCashOut.StatusCash.Active)
             ' Before any department is chosen, -1 is passed as the department id.
             Search_CashProduct_In_CashDept(-1, "")
         End If
