@@ -41,16 +41,14 @@ Partial Class CashOut_Page_Cashout_Products
 
 #Region "Sub & Function"
     Sub Search_Cash_Dept()
-        Dim Dt As New DataTable
-        Dt = ClsCash.Search_CashOutProductDept(Defaultconn, ClsCashOut.StatusCash.Active)
+        Dim Dt As DataTable = ClsCash.Search_CashOutProductDept(Defaultconn, ClsCashOut.StatusCash.Active)
         ClsFunc.AddDataTableIntoCbo(Dt, DdlDeptSearch, "ProductDeptCode", "ProductDeptID")
         Dt = ClsCash.Search_CashOutProductDept(Defaultconn, ClsCashOut.StatusCash.Active)
         ClsFunc.AddDataTableIntoCbo(Dt, DdlDeptAdd, "ProductDeptCode", "ProductDeptID", , False)
     End Sub
 
     Sub Search_CashProduct_In_CashDept(ByVal CashId As Integer, ByVal StrSelect As String)
-        Dim Dt As New DataTable
-        Dt = ClsCash.Search_CashOut_And_Dept(Defaultconn, CashId, StrSelect, ClsCashOut.SearchBy.Allow)
+        Dim Dt As DataTable = ClsCash.Search_CashOut_And_Dept(Defaultconn, CashId, StrSelect, ClsCashOut.SearchBy.Allow)
         GrCash.DataSource = Dt
         GrCash.DataBind()
     End Sub
