@@ -47,8 +47,8 @@ Partial Class CashOut_Page_Cashout_Products
         ClsFunc.AddDataTableIntoCbo(Dt, DdlDeptAdd, "ProductDeptCode", "ProductDeptID", , False)
     End Sub
 
-    Sub Search_CashProduct_In_CashDept(ByVal CashId As Integer, ByVal StrSelect As String)
-        Dim Dt As DataTable = ClsCash.Search_CashOut_And_Dept(Defaultconn, CashId, StrSelect, ClsCashOut.SearchBy.Allow)
+    Sub Search_CashProduct_In_CashDept(ByVal DeptID As Integer, ByVal StrSelect As String)
+        Dim Dt As DataTable = ClsCash.Search_CashOut_And_Dept(Defaultconn, DeptID, StrSelect, ClsCashOut.SearchBy.Allow)
         GrCash.DataSource = Dt
         GrCash.DataBind()
     End Sub
